@@ -219,6 +219,28 @@ nofile:
     End Sub
 
     ''' <summary>
+    ''' Saves the tape in the form loadtape_Click reads: vv (the last row, rw - 1), the overlong
+    ''' count, then rows 0 to vv. WriteLine quotes each row, so commas and spaces come back whole.
+    ''' </summary>
+    Public Sub Savetape_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Savetape.Click
+
+        On Error GoTo nofile
+        FileOpen(2, "tapelist.txt", OpenMode.Output)
+        On Error GoTo 0
+        WriteLine(2, rw - 1)
+        WriteLine(2, overlongs)
+        For i = 0 To rw - 1
+            WriteLine(2, tapelist(i))
+        Next i
+        FileClose()
+        equal.Focus()
+        Exit Sub
+nofile:
+        Display.Text = "No C: drive"
+        eror = 1
+    End Sub
+
+    ''' <summary>
     ''' Steps the selected register down, wrapping 0 to 9. Nothing changes while eror is set.
     ''' </summary>
     Private Sub memdown_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles memdown.Click
