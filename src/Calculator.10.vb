@@ -172,7 +172,7 @@ erread: Display.Text = "Error"
 		' file exists
 		On Error GoTo 0
 		While Not EOF(1)
-			Input(1, a)
+			a = LineInput(1)
 			Archiveview1.ListBox1.Items.Add(a)
 		End While
 		Archiveview1.ShowDialog()
