@@ -437,7 +437,11 @@ out:
                         JJ = 0
                         JJJ = 10
                         kfactoral = 1
+                        ' nkfactoral starts at (n-1)!, so the first pass gives n! and pass k (n+k)!.
                         nkfactoral = 1
+                        For j = 1 To n - 1
+                            nkfactoral = nkfactoral * j
+                        Next j
                         ' Terms are added until one leaves the sum unchanged in Double precision;
                         ' JJJ holds the sum from before the latest term. If k reaches 6000, the
                         ' run is abandoned and the prompt returns to n.
@@ -931,6 +935,7 @@ out:
                         mantissa = 0.1
                         P0 = (1 + interst) ^ (nyears + mantissa)
                         v = 0
+                        iii = 0
                         ' The search ends once P0 comes out the same on two passes, meaning the
                         ' step no longer changes it in Double precision. It also ends after 20000
                         ' passes, with "overflow".
@@ -1778,7 +1783,7 @@ out:
                                         pp = normalcurvevalue(p, sd, Xlow)
                                         pp2 = normalcurvevalue(p, sd, Xlow + Xwidth)
                                 End Select
-                                area = area + pp * Xwidth + Abs(pp2 - pp) * Xwidth / 2
+                                area = area + (pp + pp2) * Xwidth / 2
                                 Xlow = Xlow + Xwidth
                             Next k
                             ' Areas are compared in the form read back from stump after

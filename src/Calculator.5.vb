@@ -274,6 +274,7 @@ Partial Public Class Calculator
 22:
 		Mem.Items.Clear()
 		Mem.Items.Add(" " & Memory(memset))
+		digitcount = 0
 		
 		On Error GoTo 0
 		
@@ -370,6 +371,7 @@ Partial Public Class Calculator
 		
 		Mem.Items.Clear()
 		Mem.Items.Add(" " & Memory(memset))
+		digitcount = 0
 		
 		On Error GoTo 0
 		
@@ -499,7 +501,8 @@ Partial Public Class Calculator
 	
 	Private Sub negexp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles negexp.Click
 		
-		striing = Trim(Display.Text)
+		Display.Text = Trim(Display.Text)
+		striing = Display.Text
 		length = Len(striing)
 		
 		Dim negative As Integer = 0

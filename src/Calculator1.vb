@@ -27,7 +27,7 @@ Partial Public Class Calculator
             ' The length is taken before any "0" prefix. It is only used for text starting with
             ' "-", which never gets that prefix.
             wiidth = Len(Display.Text)
-            Trim(Display.Text)
+            Display.Text = Trim(Display.Text)
             ' A leading "." becomes "0.", so ".5" negates to "-0.5".
             If VB.Left(Display.Text, 1) = "." Then Display.Text = "0" & Display.Text
 
@@ -177,10 +177,9 @@ Partial Public Class Calculator
             PrintLine(1, meen)
             PrintLine(1, sumdeviations)
             PrintLine(1, runningtotal)
-            ' A blank operation is written as "z", which loading turns back into "".
-            If operation = "" Then operation = "z"
             PrintLine(1, opp)
-            PrintLine(1, operation)
+            ' A blank operation is written as "z", which loading turns back into "".
+            PrintLine(1, IIf(operation = "", "z", operation))
             PrintLine(1, tapeback)
             PrintLine(1, firstnumbersquared)
             PrintLine(1, Display.Text)
