@@ -103,13 +103,10 @@ Public Class Rig
         Check()
     End Sub
 
-    Public Property Display As String
+    Public ReadOnly Property Display As String
         Get
             Return Item("Display").Text
         End Get
-        Set(ByVal value As String)
-            Item("Display").Text = value
-        End Set
     End Property
 
     ''' <summary>
