@@ -23,18 +23,15 @@ Public Class EquationTests
             r.Click("clear")
             Solve(r, "Plane2", "2", "3", "1", "1", "2")
             Assert.Contains("Y value = 9", r.Rows())
-            r.Click("clear")
-            Solve(r, "Bessel2", "0", "1")
-            Assert.Equal({"n= 0 x= 1", "J= 0.765198"}, r.Rows().Skip(r.Rows().Count - 3).Take(2))
         End Using
     End Sub
 
     <Fact>
-    Public Sub BesselFunctionOfHigherOrders()
+    Public Sub BesselFunctionOfEachOrder()
         Using r As New Rig()
-            Solve(r, "Bessel2", "1", "1", "2", "1", "3", "1", "4", "5")
+            Solve(r, "Bessel2", "0", "1", "1", "1", "2", "1", "3", "1", "4", "5")
             Dim results = r.Rows().Where(Function(row) row.StartsWith("J=")).ToArray()
-            Assert.Equal({"J= 0.440051", "J= 0.114903", "J= 0.019563", "J= 0.391232"}, results)
+            Assert.Equal({"J= 0.765198", "J= 0.440051", "J= 0.114903", "J= 0.019563", "J= 0.391232"}, results)
         End Using
     End Sub
 
