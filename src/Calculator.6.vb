@@ -329,9 +329,9 @@ FF:
                     degback = 1
                 Else 'Note that tan-1 has been insulated from most calculator-user error
                     u = CDbl(Display.Text)
-                    ' Starts from pi/2 and adds −1/u + 1/(3u^3) − 1/(5u^5) …. For u = 2: 1.5708 −
-                    ' 0.5 + 0.0417 − 0.0063 … gives 1.1071 rad, or 63.43°.
-                    triganswer = 1.5707963267948966
+                    ' Starts from pi/2, with the sign of u, and adds −1/u + 1/(3u^3) − 1/(5u^5) ….
+                    ' For u = 2: 1.5708 − 0.5 + 0.0417 − 0.0063 … gives 1.1071 rad, or 63.43°.
+                    triganswer = Math.Sign(u) * 1.5707963267948966
                     i = 1
                     k = 2
                     v = 0.5
@@ -362,8 +362,8 @@ FF:
             Case "tanh"
                 Display.Text = CStr((Math.Exp(CDbl(Display.Text)) - Math.Exp(-1 * CDbl(Display.Text))) / (Math.Exp(CDbl(Display.Text)) + Math.Exp(-1 * CDbl(Display.Text))))
             Case "csh-1"
-                If (CDbl(Display.Text) ^ 2) <= 1 Then
-                    Display.Text = "value^2 < 1"
+                If CDbl(Display.Text) <= 1 Then
+                    Display.Text = "value < 1"
                     eror = 1
                     Exit Sub
                 End If
@@ -424,10 +424,11 @@ FF:
                     Loop
                     Display.Text = Str(triganswer)
                 Else
-                    u = CDbl(Display.Text)
+                    u = Math.Abs(CDbl(Display.Text))
                     ' ln(2u) + 1/(4u^2) − 3/(32u^4) …; k starts at 3, so the first correction is
-                    ' added. For u = 2: 1.3863 + 0.0625 − 0.0059 … gives 1.4436.
-                    triganswer = Math.Log(2 * CDbl(Display.Text))
+                    ' added. For u = 2: 1.3863 + 0.0625 − 0.0059 … gives 1.4436. The series is
+                    ' taken for |u|, and the sign put back after it.
+                    triganswer = Math.Log(2 * u)
                     i = 2
                     k = 3
                     v = 0.5
@@ -449,7 +450,7 @@ FF:
                         i = i + 2
                         k = k + 1
                     Loop
-                    Display.Text = Str(triganswer)
+                    Display.Text = Str(Math.Sign(CDbl(Display.Text)) * triganswer)
                 End If
             Case "tnh-1"
                 If (CDbl(Display.Text) ^ 2) >= 1 Then

@@ -46,6 +46,20 @@ Public Class FunctionTests
             Assert.Equal({"cos 60° (= 0.5)", "sin 30° (= 0.5)"}, r.Tape())
             r.Click("trigback", "trigback")
             Assert.Equal("cot", r.Item("trigfunction").Text)
+            r.Click("clear", "trigonometry", "trigonometry", "trigonometry", "trigonometry", "trigonometry", "trigonometry")
+            Assert.Equal("tan-1", r.Item("trigfunction").Text)
+            r.Keys("2")
+            r.Click("plusminus", "trigfunction")
+            Assert.Equal(-63.434949, CDbl(r.Display), 6)
+            r.Click("trigonometry", "trigonometry", "trigonometry", "trigonometry")
+            Assert.Equal("csh-1", r.Item("trigfunction").Text)
+            r.Keys("2")
+            r.Click("plusminus", "trigfunction")
+            Assert.Equal("value < 1", r.Display)
+            r.Click("clear", "trigonometry")
+            r.Keys("2")
+            r.Click("plusminus", "trigfunction")
+            Assert.Equal(-1.443635, CDbl(r.Display), 6)
         End Using
     End Sub
 
