@@ -95,6 +95,9 @@ Partial Public Class Calculator
                 ' flag.
                 seconds = System.Math.Round(fractionalminutes * 60, CInt(Decimalplaces.Text))
                 fractionalseconds = fractionalminutes * 60 - seconds
+                ' Seconds that round up to 60 carry into the minutes, and 60 minutes into the degrees.
+                If System.Math.Abs(seconds) = 60 Then minutes = minutes + seconds / 60 : seconds = 0
+                If System.Math.Abs(minutes) = 60 Then degrees = degrees + minutes / 60 : minutes = 0
             Case "J>c"
                 ' 0.2389 is calories per joule.
                 Display.Text = Display.Text * 0.2389
@@ -139,16 +142,16 @@ Partial Public Class Calculator
             Else
                 tapelist(rw) = "K" & operation & Conversion_Renamed.Text & " " & runner & degree & "   (= " & runner2 & ")"
             End If
-            ' This must run after the tape line is built and before writeout. Otherwise the button
-            ' keeps an empty caption.
-            If store <> "" Then Conversion_Renamed.Text = store
-            store = ""
             writeout()
             ' rw advances after writeout, so each result takes the next tapelist slot.
             rw = rw + 1
             scrolopen()
             preprint = 1
         End If
+        ' This must run after the tape line is built, whether or not rgon let it be written.
+        ' Otherwise the button keeps an empty caption.
+        If store <> "" Then Conversion_Renamed.Text = store
+        store = ""
 after: 
         operationexecute = 1
         decimalcount = 0

@@ -78,6 +78,11 @@ Public Class FunctionTests
             Assert.Equal({"log 1000 (= 3)", "ln 1 (= 0)"}, r.Tape())
             r.Click("conversionreverse", "conversionreverse")
             Assert.Equal("dms", r.Item("Conversion_Renamed").Text)
+            r.Click("regression", "ConversionAdv", "ConversionAdv", "ConversionAdv", "ConversionAdv", "ConversionAdv", "ConversionAdv")
+            r.Keys("212")
+            r.Click("Conversion_Renamed")
+            Assert.Equal("100", r.Display)
+            Assert.Equal("°F>C", r.Item("Conversion_Renamed").Text)
         End Using
     End Sub
 
