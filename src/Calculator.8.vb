@@ -242,7 +242,7 @@ error_handler:
             ' In a running chain the power is applied right away. For 2 then ^3 the display shows
             ' " 8", since Str puts a leading space before positive numbers.
             firstnumber = firstnumber ^ CDbl(Display.Text)
-            If System.Math.Abs(firstnumber + CDbl(Display.Text)) <= 1.0E+15 Then
+            If System.Math.Abs(firstnumber) <= 1.0E+15 Then
                 firstnumberc = firstnumberc ^ CDbl(Display.Text)
             Else
                 firstnumberc = 0
@@ -360,9 +360,10 @@ error_handler:
                     If (getmean = 1 Or getmean = 2 Or getmean = 3 Or getmean = 4) And opp = 1 Then
                         tapelist(rw - 1) = tapeback
                         meancount = meancount + 1.0#
-                        ' firstnumber holds the running sum of the earlier entries, so adding the
-                        ' current one gives the mean. For 2, 4 and 9 that is 15 / 3 = 5.
-                        meen = (firstnumber + CDbl(Display.Text)) / meancount
+                        ' firstnumber (firstnumberc outside Real mode) holds the running sum of the
+                        ' earlier entries, so adding the current one gives the mean. For 2, 4 and 9
+                        ' that is 15 / 3 = 5.
+                        meen = (IIf(Trim(Label4.Text) = "Real", firstnumber, firstnumberc) + CDbl(Display.Text)) / meancount
                         firstnumbersquared = firstnumbersquared + (CDbl(Display.Text) ^ 2)
                         ' rms is the square root of the mean of the squares. For 3 and 4 that is
                         ' sqrt(25 / 2), about 3.536.

@@ -61,9 +61,10 @@ Partial Public Class Calculator
 					If getmean = 5 Then medianmaker()
 					If getmean = 6 Then modemaker()
 					If (getmean = 1 Or getmean = 2 Or getmean = 3 Or getmean = 4) And opp = 1 Then
-						' firstnumber has not had this entry added yet, so this is the mean
-						' including the entry. For entries 3 and 5: (3 + 5) / 2 = 4.
-						meen = (firstnumber + Val(Display.Text)) / meancount
+						' The total (firstnumber, or firstnumberc outside Real mode) has not had
+						' this entry added yet, so this is the mean including the entry. For
+						' entries 3 and 5: (3 + 5) / 2 = 4.
+						meen = (IIf(Trim(Label4.Text) = "Real", firstnumber, firstnumberc) + Val(Display.Text)) / meancount
 						firstnumbersquared = firstnumbersquared + Val(Display.Text) ^ 2
 						' RMS is the square root of the mean of the squares. For 3 and 5: sqrt((9
 						' + 25) / 2) = sqrt(17).

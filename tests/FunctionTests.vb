@@ -135,6 +135,15 @@ Public Class FunctionTests
             Assert.Contains("+ 9 (rms = 5)", r.Rows())
             Assert.Contains("+ 9 (med = 3)", r.Rows())
             Assert.Contains("+ 9 (mde = 3)", r.Rows())
+            r.Click("clear")
+            r.Keys("1000+5")
+            r.Click("Interest")
+            r.Keys("10=")
+            r.Click("clear", "mean")
+            r.Keys("3+5+")
+            Assert.Equal("+ 5 (µ = 4)", r.Rows().Last())
+            r.Keys("7=")
+            Assert.Contains("+ 7 (µ = 5)", r.Rows())
         End Using
     End Sub
 
