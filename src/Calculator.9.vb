@@ -338,11 +338,12 @@ currfailure:
 		removeleft(z)
 		z = ","
 		removeleft(z)
-		' A line that parses to zero leaves the display unchanged.
+		' A line that parses to zero leaves the display unchanged. Val reads the number and stops
+		' at a label left after it, such as "(m 1" or "(pi".
 		If Val(PTitem) = 0 Then
 			Exit Sub
 		Else
-            PTitem = Str(CDbl(PTitem))
+            PTitem = Str(Val(PTitem))
 			Display.Text = Trim(PTitem)
 			expbox()
 			digitcount = 1

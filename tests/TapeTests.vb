@@ -16,6 +16,13 @@ Public Class TapeTests
             tape.SelectedIndex = tape.Items.Count - 1
             r.Raise(tape, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal("28", r.Display)
+            r.Click("clear")
+            r.Keys("5")
+            r.Click("setmemory", "clear", "readmemory")
+            r.Keys("+")
+            tape.SelectedIndex = tape.Items.Count - 1
+            r.Raise(tape, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal("5", r.Display)
         End Using
     End Sub
 
