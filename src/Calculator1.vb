@@ -230,10 +230,9 @@ Partial Public Class Calculator
             On Error GoTo 7               '7 prints an error message if not in place.
 
             ' The relative file name resolves against the current working directory, so it must
-            ' match SaveMemory_Click. Only this open is covered by the handler at 7, because error
-            ' trapping is switched off on the next line.
+            ' match SaveMemory_Click. The open and every read are covered by the handler at 7,
+            ' which closes the file, until error trapping is switched off after the last read.
             FileOpen(1, "papertape calculator data.txt", OpenMode.Input)
-            On Error GoTo 0
             For i = 0 To 9  'mem
                 Input(1, memory(i))
             Next i
@@ -323,6 +322,7 @@ Partial Public Class Calculator
             Input(1, mean.Text)
 
             Input(1, scrll) 'scroll value 
+            On Error GoTo 0
 
             FileClose()
 
@@ -337,7 +337,8 @@ Partial Public Class Calculator
 
         Exit Sub
 
-7:      Display.Text = "No data."
+7:      FileClose()
+        Display.Text = "No data."
         eror = 1
 
     End Sub
@@ -552,7 +553,7 @@ Partial Public Class Calculator
         ' last call.
         If scrollused = 0 Then
             wiidth = Len(tapelist(rw - 1))
-            If wiidth > 27 Then overlongs = overlongs + 1
+            If wiidth > 28 Then overlongs = overlongs + 1
         End If
 
         scrollused = 0

@@ -134,6 +134,9 @@ L14:
                 operationexecute = 1
                 Exit Sub
             End If
+        Else
+            Display.Text = "Select X."
+            Exit Sub
         End If
 
         y = a + b * CDbl(Display.Text) 'this executes the regression formula
@@ -197,7 +200,6 @@ ending:
         'loads a tape from the tapelist.txt file
         On Error GoTo nofile
         FileOpen(2, "tapelist.txt", OpenMode.Input)
-        On Error GoTo 0
         Input(2, vv)
         Input(2, basher)
         ' Overlong answers from the file add to those already counted here.
@@ -205,6 +207,7 @@ ending:
         For i = 0 To vv
             Input(2, tapelist(rw + i))
         Next i
+        On Error GoTo 0
         ' With no arguments FileClose closes every open file, not just number 2.
         FileClose()
         rw = rw + vv
@@ -214,6 +217,9 @@ ending:
         equal.Focus()
         Exit Sub
 nofile:
+        ' A file that ends early leaves vv as read, which writeout would add to rw.
+        FileClose()
+        vv = 0
         Display.Text = "No tape saved."
         eror = 1
     End Sub
@@ -436,14 +442,17 @@ nofile:
                 sumX2timesY = sumX2timesY - (n * x2bar * y2bar)
                 sumX1timesX2 = sumX1timesX2 - (n * x1bar * x2bar)
                 ' The determinant is zero when X1 and X2 are perfectly correlated or either one is
-                ' constant. The slopes and intercept then keep their values from the previous
-                ' pass.
+                ' constant. The message then replaces the display and no results print, though
+                ' the point stays stored.
                 If (System.Math.Pow(sumX1timesX2, 2) - (sumX1sqrd * sumX2sqrd)) <> 0 Then
                     b2 = (((sumX1timesY * sumX1timesX2) - (sumX1sqrd * sumX2timesY)) / ((sumX1timesX2 ^ 2) - (sumX1sqrd * sumX2sqrd)))
                     ' A nonzero determinant rules out a zero sumX1sqrd, because a constant X1 also
                     ' makes sumX1timesX2 zero.
                     b1 = ((sumX1timesY - (b2 * sumX1timesX2)) / sumX1sqrd)
                     a2 = y2bar - (b1 * x1bar) - (b2 * x2bar)
+                Else
+                    Display.Text = "m=0.Input X1."
+                    Exit Sub
                 End If
                 ' Residual error has n − 3 degrees of freedom (two slopes and an intercept), so it
                 ' is only figured from four points and stays 0 below that. Abs keeps rounding from

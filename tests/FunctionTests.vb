@@ -158,6 +158,11 @@ Public Class FunctionTests
             Assert.Equal("Select X.", r.Display)
             r.Keys("10=")
             Assert.Equal("X= 10: Y= 20", r.Tape().Last())
+            For Each letter In "Select X."
+                r.Click("backspace")
+            Next
+            r.Keys("=")
+            Assert.Equal("Select X.", r.Display)
         End Using
     End Sub
 
@@ -171,6 +176,10 @@ Public Class FunctionTests
             Assert.Equal("Select X1.", r.Display)
             r.Keys("2=2=")
             Assert.Equal({"X1=2, X2=2", "Y= 11"}, r.Tape().Skip(12))
+            r.Click("clear", "multipleregression")
+            r.Keys("1=2=5=2=4=7=3=6=9=")
+            Assert.Equal("m=0.Input X1.", r.Display)
+            Assert.Equal("3. 3, 6, 9", r.Tape().Last())
         End Using
     End Sub
 End Class

@@ -79,6 +79,12 @@ Public Class MemoryTests
             Assert.Equal("42", Shown(r))
             r.Click("clear", "readmemory")
             Assert.Equal("42", r.Display)
+            File.WriteAllLines("papertape calculator data.txt", saved.Split({vbCrLf, vbLf}, StringSplitOptions.None).Take(5))
+            r.Click("clear", "Loadload")
+            Assert.Equal("No data.", r.Display)
+            File.WriteAllText("papertape calculator data.txt", saved)
+            r.Click("clear", "Loadload")
+            Assert.Equal("42", Shown(r))
         End Using
     End Sub
 End Class
