@@ -1337,6 +1337,12 @@ out:
                         End If
                     Case "interst"
                         interst = Display.Text
+                        If interst = 0 Then
+                            Display.Text = "int. rate"
+                            operationexecute = 1
+                            decimalcount = 0
+                            Exit Sub
+                        End If
                         interst = interst / 100
                         Display.Text = "periods"
                         quad = "n"
