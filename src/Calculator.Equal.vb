@@ -612,7 +612,7 @@ errorhandler:
         If Val(Decimalplaces.Text) < 0 Then Decimalplaces.Text = "0"
         If VB.Int(Val(Decimalplaces.Text)) <> Val(Decimalplaces.Text) Then Decimalplaces.Text = Str(VB.Int(Val(Decimalplaces.Text)))
         Decimalplaces.Text = CStr(Val(Decimalplaces.Text))
-        If CDbl(Decimalplaces.Text) > 15 Then Decimalplaces.Text = CStr(15)
+        If CDbl(Decimalplaces.Text) > 15 Then Decimalplaces.Text = "15"
     End Sub
 
 End Class

@@ -526,7 +526,7 @@ out:
                         ' Annuity factor (1 − (1+i)^−n)/i. For 100000 at 6% over 30 years: i =
                         ' 0.005, n = 360, factor ≈ 166.79, so the monthly bill is about 599.55.
                         P0 = (1 - (1 / (1 + interst) ^ nyears)) / interst
-                        rent = CDbl((principal) / P0)
+                        rent = principal / P0
                         Display.Text = Str(rent)
                         tapelist(rw) = "loan = " & CStr(principal)
                         rw = rw + 1
@@ -546,7 +546,7 @@ out:
                         rw = rw + 1
                         ' Interest is the total paid minus the loan: 360 × 599.55 − 100000 ≈
                         ' 115838 in the example.
-                        processnumber(Str(CDbl(nyears * CDbl(rent) - principal)))
+                        processnumber(Str(nyears * rent - principal))
                         tapelist(rw) = "interest: $" & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -597,7 +597,7 @@ out:
                         interst = interst / 12
                         nyears = nyears * 12
                         P0 = (1 - (1 / (1 + interst) ^ nyears)) / interst
-                        rent = CDbl((principal) / P0)
+                        rent = principal / P0
                         Decimalplaces.Text = "2"
                         processnumber(Str(rent))
                         Decimalplaces.Text = "6"
@@ -747,7 +747,7 @@ out:
                         tapelist(rw) = "Max. Loan:  $ " & stump
                         rw = rw + 1
                         ' Interest is the total of all payments minus the loan they repay.
-                        processnumber(Str(CDbl(nyears * CDbl(maxloan2) - principal)))
+                        processnumber(Str(nyears * maxloan2 - principal))
                         tapelist(rw) = "interest: $" & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -792,10 +792,10 @@ out:
                         maxloan2 = p * (1 + interst) ^ nyears
                         intgained = maxloan2 - p
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(maxloan2)))
+                        processnumber(Str(maxloan2))
                         tapelist(rw) = "Future Value:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -843,7 +843,7 @@ out:
                         processnumber(Str(CDbl(principal)))
                         tapelist(rw) = "Pres. Value:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -888,7 +888,7 @@ out:
                         tapelist(rw) = "Interest Rate:  " & stump & " %"
                         rw = rw + 1
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(FV - p)))
+                        processnumber(Str(FV - p))
                         tapelist(rw) = "interest: $" & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -954,11 +954,11 @@ out:
                                 Exit Sub
                             End If
                         Loop
-                        processnumber(Str(CDbl(nyears)))
+                        processnumber(Str(nyears))
                         tapelist(rw) = "periods:  " & stump & " "
                         rw = rw + 1
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(FV - p)))
+                        processnumber(Str(FV - p))
                         tapelist(rw) = "interest: $" & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -1047,7 +1047,7 @@ out:
                                 ' payments, or no positive rate would produce it. The prompt shows
                                 ' that bound; for example, 100 over 12 periods gives "val <
                                 ' $1200".
-                                If FV >= CDbl(rent * nyears) Or FV < 0 Then
+                                If FV >= rent * nyears Or FV < 0 Then
                                     Display.Text = "val < $" & CStr(rent * nyears)
                                     operationexecute = 1
                                     decimalcount = 0
@@ -1056,7 +1056,7 @@ out:
                             Case "future"
                                 ' A future value at or below the sum of the deposits would need a
                                 ' rate of zero or less.
-                                If FV <= CDbl(rent * nyears) Then
+                                If FV <= rent * nyears Then
                                     Display.Text = "val > $" & CStr(rent * nyears)
                                     operationexecute = 1
                                     decimalcount = 0
@@ -1069,7 +1069,7 @@ out:
                             Case "pperiods"
                             Case "loanperiod"
                             Case "loaninterest"
-                                If FV >= CDbl(rent * nyears) Or FV < 0 Then
+                                If FV >= rent * nyears Or FV < 0 Then
                                     Display.Text = "loan<$" & CStr(rent * nyears)
                                     operationexecute = 1
                                     decimalcount = 0
@@ -1122,7 +1122,7 @@ out:
                         ' When the withdrawal is no larger than one period's interest on the
                         ' principal, the balance never falls. 1000 at 5% earns 50 a period, so a
                         ' withdrawal of 50 lasts forever.
-                        If (ainttog = "pperiods" And CDbl(rent / interst) <= CDbl(FV)) Or (ainttog = "loanperiod" And CDbl(rent / interst) <= CDbl(FV)) Then
+                        If (ainttog = "pperiods" And rent / interst <= FV) Or (ainttog = "loanperiod" And rent / interst <= FV) Then
                             Select Case ainttog
                                 Case "pperiods"
                                     tapelist(rw) = "Time Periods:  perpetual"
@@ -1269,23 +1269,23 @@ out:
                         Loop
                         Select Case ainttog
                             Case "present", "future"
-                                processnumber(Str(CDbl(interst)))
+                                processnumber(Str(interst))
                                 tapelist(rw) = "Interest Rate:  " & CStr(CDbl(stump) * 100) & " %"
                             Case "fperiods", "pperiods"
-                                processnumber(Str(CDbl(nyears)))
+                                processnumber(Str(nyears))
                                 tapelist(rw) = "Time Periods:  " & stump & " "
                             Case "loaninterest"
                                 ' loaninterest solved a monthly rate; multiplying by 12 gives the
                                 ' annual rate that is printed.
                                 interst = interst * 12
-                                processnumber(Str(CDbl(interst)))
+                                processnumber(Str(interst))
                                 tapelist(rw) = "Interest Rate:  " & CStr(CDbl(stump) * 100) & " %"
                             Case "loanperiod"
                                 ' loanperiod solved a month count, and it is turned into years
                                 ' here. That is why its interest line below multiplies by 12
                                 ' again.
                                 nyears = nyears / 12
-                                processnumber(Str(CDbl(nyears)))
+                                processnumber(Str(nyears))
                                 tapelist(rw) = "Years:  " & stump & " "
                         End Select
                         rw = rw + 1
@@ -1295,13 +1295,13 @@ out:
                                 ' Interest is the gap between the value and the sum of the
                                 ' payments. Abs covers both present values, which lie below that
                                 ' sum, and future values, which lie above it.
-                                processnumber(Str(CDbl(Abs((FV - rent * nyears)))))
+                                processnumber(Str(Abs(FV - rent * nyears)))
                                 tapelist(rw) = "interest earned: $" & stump
                             Case "loaninterest"
-                                processnumber(Str(CDbl(Abs((FV - rent * nyears)))))
+                                processnumber(Str(Abs(FV - rent * nyears)))
                                 tapelist(rw) = "interest paid: $" & stump
                             Case "loanperiod"
-                                processnumber(Str(CDbl(Abs((FV - rent * nyears * 12)))))
+                                processnumber(Str(Abs(FV - rent * nyears * 12)))
                                 tapelist(rw) = "interest paid: $" & stump
                         End Select
                         Decimalplaces.Text = "6"
@@ -1369,10 +1369,10 @@ out:
                         FV = rent * P0
                         intgained = FV - rent * nyears
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(FV)))
+                        processnumber(Str(FV))
                         tapelist(rw) = "Fut. Value:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -1425,10 +1425,10 @@ out:
                         rent = FV / P0
                         intgained = FV - rent * nyears
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(rent)))
+                        processnumber(Str(rent))
                         tapelist(rw) = "Req. deposit:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -1483,7 +1483,7 @@ out:
                         processnumber(Str(CDbl(principal)))
                         tapelist(rw) = "Present Value:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -1540,13 +1540,13 @@ out:
                         P0 = (1 - (1 / (1 + interst) ^ nyears)) / interst
                         ' A principal of 772.17 at 5% over 10 periods allows withdrawals of about
                         ' 100.
-                        rent = CDbl(principal / P0)
+                        rent = principal / P0
                         intgained = rent * nyears - principal
                         Decimalplaces.Text = "2"
-                        processnumber(Str(CDbl(rent)))
+                        processnumber(Str(rent))
                         tapelist(rw) = "Max Withdrawal:  $ " & stump
                         rw = rw + 1
-                        processnumber(Str(CDbl(intgained)))
+                        processnumber(Str(intgained))
                         tapelist(rw) = "Interest:  $ " & stump
                         rw = rw + 1
                         Decimalplaces.Text = "6"
@@ -1599,16 +1599,16 @@ out:
                         End If
                         Select Case ainttog
                             Case "stddev"
-                                processnumber(Str(CDbl(stddev)))
+                                processnumber(Str(stddev))
                                 tapelist(rw) = CStr(v) & ",  " & CStr(p) & ":     s =" & stump
                             Case "variance"
-                                processnumber(Str(CDbl(variance)))
+                                processnumber(Str(variance))
                                 tapelist(rw) = CStr(v) & ",  " & CStr(p) & ":     s2 =" & stump
                             Case "meangroup"
-                                processnumber(Str(CDbl(meen)))
+                                processnumber(Str(meen))
                                 tapelist(rw) = CStr(v) & ",  " & CStr(p) & ":     µ =" & stump
                             Case "rmsgroup"
-                                processnumber(Str(CDbl(meensqrd)))
+                                processnumber(Str(meensqrd))
                                 tapelist(rw) = CStr(v) & ",  " & CStr(p) & ":    rms =" & stump
                             Case "modegroup"
                                 ' Bubble sort by value, moving each frequency with its value. The
@@ -1703,7 +1703,7 @@ out:
                                         iii = meancount
                                     End If
                                 Next iii
-                                processnumber(Str(CDbl(median)))
+                                processnumber(Str(median))
                                 tapelist(rw) = v & "   " & p & ":    median =" & stump
                         End Select
                         writeout()
@@ -1796,7 +1796,7 @@ out:
                             ' processnumber, so the loop ends when that form repeats between
                             ' passes. After 8000 passes it stops with "overflow" and prints the
                             ' last area.
-                            processnumber(Str(CDbl(area)))
+                            processnumber(Str(area))
                             area = stump
                             toppp = toppp + 50
                             Xwidth = (X2 - X1) / toppp

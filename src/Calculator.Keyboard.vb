@@ -457,7 +457,7 @@ errorlabel: Display.Text = "No archive."
 				' oppar = 1 means the tape line is open and nothing has been calculated inside the
 				' bracket yet. CP_Click relies on this.
 				oppar = 1
-				Display.Text = CStr(0)
+				Display.Text = "0"
 				digitcount = 0
 				runningtotal = 0
 				operation = ""

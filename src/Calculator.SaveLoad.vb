@@ -408,7 +408,7 @@ Partial Public Class Calculator
             tapelist(rw) = "------------"
             rw = rw + 1
 
-            Call processnumber(Str(CDbl(firstnumber)))
+            Call processnumber(Str(firstnumber))
 
             tapelist(rw) = "= " & stump & "   X=" & meencount & "   data=" & meancount
             rw = rw + 1
@@ -422,13 +422,13 @@ Partial Public Class Calculator
                 Select Case ainttog
                     Case "stddev"
 
-                        Call processnumber(Str(CDbl(stddev)))
+                        Call processnumber(Str(stddev))
 
                         tapelist(rw) = "  s(pop)= " & stump
                         rw = rw + 1
                     Case "variance"
 
-                        Call processnumber(Str(CDbl(variance)))
+                        Call processnumber(Str(variance))
                         tapelist(rw) = "  s2(pop)= " & stump
                         rw = rw + 1
                 End Select
