@@ -532,13 +532,11 @@ CE100fail:
 		
 		Dim exponentfound As Integer
 		Dim pointfound As Integer
-		Dim rstringafterdecimal As String
 		
         ' Only magnitudes above 999999 are rewritten. Text that already has an exponent is left
         ' alone.
         If Math.Abs(CDbl(displaytext)) <= 999999 Then Exit Sub
 		wiidth = Len(displaytext)
-		rstringafterdecimal = CStr(0)
 		striing = displaytext
 		letter = "E"
 		findlett()

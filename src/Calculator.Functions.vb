@@ -7,7 +7,6 @@ Partial Public Class Calculator
     Private Sub squareroot_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles squareroot.Click
         fixdecimal_Click()
         If operation = "i" Then Exit Sub 'entered i for statistics
-        Dim ua As String
         If scrll <> 0 Then
             ' scrll is set to -1 before mean_Click is called, so mean_Click runs with that value.
             scrll = -1

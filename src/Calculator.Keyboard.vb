@@ -15,16 +15,14 @@ Partial Public Class Calculator
 	''' </summary>
 	Private Sub disnummemstng(ByVal addorsub As Object)
 		' insert incoming buffer number in memory into memory variable
-		Dim ll, m, m1, m2, m3, m5, m6, ot As Integer
+		Dim ll, m, m1, m5, m6, ot As Integer
 		Dim v As Double
 		Dim BQ As String
 		
 		ll = Len(memory(memset)) ' length of memory
-		m2 = Len(Display.Text) ' length of incoming stack
 		m1 = 0 ' step counter used in check for no number in memory
 		m = 0
 		m5 = 0
-		m3 = 0
 		For i = 1 To ll
 			If m1 = 1 Then ' if already found number will execute following code until number read
 				If VB.IsNumeric(VB.Mid(memory(memset), i, 1)) Or VB.Mid(memory(memset), i, 1) = "." Or VB.Mid(memory(memset), i, 1) = "E" Or VB.Mid(memory(memset), i, 1) = "+" Or VB.Mid(memory(memset), i, 1) = "-" Then
@@ -203,12 +201,10 @@ errorlabel: Display.Text = "No archive."
 	
 	' traps keyboard strokes and assigns them to buttons
 	Private Sub calculator_keypress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-		Dim k, bb, xl As Integer
-		Dim ua As Char
+		Dim k, bb As Integer
 		
 		' trap and handle cursors
 		' and invalid input
-		Dim tbox As Windows.Forms.TextBox
 		
 		focuss() ' control panel
 		
@@ -371,15 +367,11 @@ errorlabel: Display.Text = "No archive."
 	
 	Private Sub Calculator_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 		
-		Dim bb As System.Windows.Forms.Keys
-		Dim ua As Integer
-		
 		' allows the function keys to work
 		
 		focuss()
 		
 		If eror <> 0 Then Exit Sub
-		ua = CInt(e.KeyCode)
 		Select Case e.KeyCode
 			Case System.Windows.Forms.Keys.Back
 				' Tells the keypress handler that follows not to append this key.
