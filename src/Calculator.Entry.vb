@@ -326,18 +326,12 @@ currfailure:
 		PTlength = Len((ppertape))
 		If Microsoft.VisualBasic.Left(PTitem, 1) = "+" Or Microsoft.VisualBasic.Left(PTitem, 1) = "-" Or Microsoft.VisualBasic.Left(PTitem, 1) = "*" Or Microsoft.VisualBasic.Left(PTitem, 1) = "÷" Or Microsoft.VisualBasic.Left(PTitem, 1) = "d" Or Microsoft.VisualBasic.Left(PTitem, 1) = "q" Or Microsoft.VisualBasic.Left(PTitem, 1) = "v" Or Microsoft.VisualBasic.Left(PTitem, 1) = "^" Or Microsoft.VisualBasic.Left(PTitem, 1) = "i" Then PTitem = Microsoft.VisualBasic.Right(PTitem, PTlength - 1)
 		If Microsoft.VisualBasic.Left(PTitem, 1) = "+" Or Microsoft.VisualBasic.Left(PTitem, 1) = "-" Or Microsoft.VisualBasic.Left(PTitem, 1) = "*" Or Microsoft.VisualBasic.Left(PTitem, 1) = "÷" Or Microsoft.VisualBasic.Left(PTitem, 1) = "d" Or Microsoft.VisualBasic.Left(PTitem, 1) = "q" Or Microsoft.VisualBasic.Left(PTitem, 1) = "v" Or Microsoft.VisualBasic.Left(PTitem, 1) = "^" Or Microsoft.VisualBasic.Left(PTitem, 1) = "i" Then PTitem = Microsoft.VisualBasic.Right(PTitem, PTlength - 1)
-		z = "%"
-		remlett(z)
-		z = ")"
-		remlett(z)
-		z = "$"
-		remlett(z)
-		z = ":"
-		removeleft(z)
-		z = "="
-		removeleft(z)
-		z = ","
-		removeleft(z)
+		remlett("%")
+		remlett(")")
+		remlett("$")
+		removeleft(":")
+		removeleft("=")
+		removeleft(",")
 		' A line that parses to zero leaves the display unchanged. Val reads the number and stops
 		' at a label left after it, such as "(m 1" or "(pi".
 		If Val(PTitem) = 0 Then

@@ -239,7 +239,6 @@ Partial Public Class Calculator
 	Private stump As String
 	Private store As String
 	Private spaces As String
-	Private z As String
 	Private zz As String
 	Private zzz As String
 	Private striing As String
