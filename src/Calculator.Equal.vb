@@ -263,11 +263,11 @@ error_handler:
         ' The regression modes take over Enter completely. changeenter chooses which regression
         ' routine runs.
         If operation = "reg" And changeenter = 0 Then
-            Call regression_Click(abcd, efgh)
+            Call regression_Click(noSender, noEventArgs)
             Exit Sub
         End If
         If operation = "Mreg" And changeenter = 0 Then
-            Call multipleregression_Click(abcd, efgh)
+            Call multipleregression_Click(noSender, noEventArgs)
             Exit Sub
         End If
         If operation = "reg" And changeenter = 1 Then
@@ -279,7 +279,7 @@ error_handler:
             Exit Sub
         End If
         If equation <> "" Then
-            Call ENTER_Click(abcd, efgh)
+            Call ENTER_Click(noSender, noEventArgs)
         End If
         If Not IsNumeric(Display.Text) Then Exit Sub
         response = 0

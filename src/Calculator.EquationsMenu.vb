@@ -83,7 +83,7 @@ Partial Public Class Calculator
         ' Menu picks are ignored while eror is set or an operation is pending.
         If eror = 0 Then
             If operation <> "" Then Exit Sub
-            Call clear_Click(abcd, efgh)
+            Call clear_Click(noSender, noEventArgs)
             ENTER.Visible = True
             equation = (dummy1)
             Display.Text = (dummy2)
@@ -138,7 +138,7 @@ Partial Public Class Calculator
 
         If eror = 0 Then
             If operation <> "" Then Exit Sub
-            Call clear_Click(abcd, efgh)
+            Call clear_Click(noSender, noEventArgs)
             ENTER.Visible = True
             equation = (dummy1)
             Display.Text = (dummy2)
@@ -212,7 +212,7 @@ Partial Public Class Calculator
             ' meancount is saved before clear_Click and restored after it, so the count of entered
             ' values survives the clear.
             carrypast = meancount
-            Call clear_Click(abcd, efgh)
+            Call clear_Click(noSender, noEventArgs)
             meancount = carrypast
             carrypast = 0
             ENTER.Visible = True

@@ -242,107 +242,107 @@ errorlabel: Display.Text = "No archive."
 		If IsNumeric(Display.Text) Or bb = 2 Or bb = 1 Or bb = 3 Or bb = 4 Or bb = 5 Then
 			Select Case e.KeyChar
 				Case "1"
-					' Handlers are called directly with abcd and efgh as sender and arguments, so
-					' they must not depend on either.
-					bttn1_Click(abcd, efgh)
+					' Handlers are called directly with noSender and noEventArgs as sender and
+					' arguments, so they must not depend on either.
+					bttn1_Click(noSender, noEventArgs)
 				Case "2"
-					bttn2_Click(abcd, efgh)
+					bttn2_Click(noSender, noEventArgs)
 				Case "3"
-					bttn3_Click(abcd, efgh)
+					bttn3_Click(noSender, noEventArgs)
 				Case "4"
-					bttn4_Click(abcd, efgh)
+					bttn4_Click(noSender, noEventArgs)
 				Case "5"
-					bttn5_Click(abcd, efgh)
+					bttn5_Click(noSender, noEventArgs)
 				Case "6"
-					bttn6_Click(abcd, efgh)
+					bttn6_Click(noSender, noEventArgs)
 				Case "7"
-					bttn7_Click(abcd, efgh)
+					bttn7_Click(noSender, noEventArgs)
 				Case "8"
-					bttn8_Click(abcd, efgh)
+					bttn8_Click(noSender, noEventArgs)
 				Case "9"
-					bttn9_Click(abcd, efgh)
+					bttn9_Click(noSender, noEventArgs)
 				Case "0"
-					bttn0_Click(abcd, efgh)
+					bttn0_Click(noSender, noEventArgs)
 				Case "."
-					decimal_Renamed_Click(abcd, efgh)
+					decimal_Renamed_Click(noSender, noEventArgs)
 				Case "+"
-					plus_Click(abcd, efgh)
+					plus_Click(noSender, noEventArgs)
 				Case "*"
-					times_Click(abcd, efgh)
+					times_Click(noSender, noEventArgs)
 				Case "-"
-					minus_Click(abcd, efgh)
+					minus_Click(noSender, noEventArgs)
 				Case "/"
-					divide_Click(abcd, efgh)
+					divide_Click(noSender, noEventArgs)
 				Case "="
-					equal_Click(abcd, efgh)
+					equal_Click(noSender, noEventArgs)
 				Case "d"
-					X2function_Click(abcd, efgh)
+					X2function_Click(noSender, noEventArgs)
 				Case "D"
-					X2function_Click(abcd, efgh)
+					X2function_Click(noSender, noEventArgs)
 				Case "q"
-					squareroot_Click(abcd, efgh)
+					squareroot_Click(noSender, noEventArgs)
 				Case "Q"
-					squareroot_Click(abcd, efgh)
+					squareroot_Click(noSender, noEventArgs)
 				Case "v"
-					inverse_Click(abcd, efgh)
+					inverse_Click(noSender, noEventArgs)
 				Case "V"
-					inverse_Click(abcd, efgh)
+					inverse_Click(noSender, noEventArgs)
 				Case "E"
-					exponent_Click(abcd, efgh)
+					exponent_Click(noSender, noEventArgs)
 				Case "e"
-					exponent_Click(abcd, efgh)
+					exponent_Click(noSender, noEventArgs)
 				Case "^"
-					ythpower_Click(abcd, efgh)
+					ythpower_Click(noSender, noEventArgs)
 				Case "["
-					OP_Click(abcd, efgh)
+					OP_Click(noSender, noEventArgs)
 				Case "]"
-					CP_Click(abcd, efgh)
+					CP_Click(noSender, noEventArgs)
 				Case "("
-					OP_Click(abcd, efgh)
+					OP_Click(noSender, noEventArgs)
 				Case ")"
-					CP_Click(abcd, efgh)
+					CP_Click(noSender, noEventArgs)
 				Case "%"
-					percent_Click(abcd, efgh)
+					percent_Click(noSender, noEventArgs)
 				Case "{"
-					OP_Click(abcd, efgh)
+					OP_Click(noSender, noEventArgs)
 				Case "}"
-					CP_Click(abcd, efgh)
+					CP_Click(noSender, noEventArgs)
 				Case "c"
-					clear_Click(abcd, efgh)
+					clear_Click(noSender, noEventArgs)
 				Case "C"
-					clear_Click(abcd, efgh)
+					clear_Click(noSender, noEventArgs)
 				Case "x"
-					ClearList_Click(abcd, efgh)
+					ClearList_Click(noSender, noEventArgs)
 				Case "X"
-					ClearList_Click(abcd, efgh)
+					ClearList_Click(noSender, noEventArgs)
 				Case "`"
-					negexp_Click(abcd, efgh)
+					negexp_Click(noSender, noEventArgs)
 				Case "i"
-					Interest_Click(abcd, efgh)
+					Interest_Click(noSender, noEventArgs)
 				Case "j"
-					trigfunction_Click(abcd, efgh)
+					trigfunction_Click(noSender, noEventArgs)
 				Case "k"
-					Conversion_Renamed_Click(abcd, efgh)
+					Conversion_Renamed_Click(noSender, noEventArgs)
 				Case "J"
-					trigfunction_Click(abcd, efgh)
+					trigfunction_Click(noSender, noEventArgs)
 				Case "K"
-					Conversion_Renamed_Click(abcd, efgh)
+					Conversion_Renamed_Click(noSender, noEventArgs)
 				Case "s"
-					plusminus_Click(abcd, efgh)
+					plusminus_Click(noSender, noEventArgs)
 				Case "S"
-					plusminus_Click(abcd, efgh)
+					plusminus_Click(noSender, noEventArgs)
 				Case "b"
-					trigfunction_Click(abcd, efgh)
+					trigfunction_Click(noSender, noEventArgs)
 				Case "B"
-					trigfunction_Click(abcd, efgh)
+					trigfunction_Click(noSender, noEventArgs)
 				Case "n"
-					Conversion_Renamed_Click(abcd, efgh)
+					Conversion_Renamed_Click(noSender, noEventArgs)
 				Case "N"
-					Conversion_Renamed_Click(abcd, efgh)
+					Conversion_Renamed_Click(noSender, noEventArgs)
 				Case "m"
-					constants_Renamed_Click(abcd, efgh)
+					constants_Renamed_Click(noSender, noEventArgs)
 				Case "M"
-					constants_Renamed_Click(abcd, efgh)
+					constants_Renamed_Click(noSender, noEventArgs)
 			End Select
 		Else
 			' takes no action unless character is a number
@@ -360,7 +360,7 @@ errorlabel: Display.Text = "No archive."
 		If k = 13 Then
 			If IsNumeric(Display.Text) Then
 			Else
-				Call labelcmd_Click(abcd, efgh)
+				Call labelcmd_Click(noSender, noEventArgs)
 			End If
 		End If
 	End Sub
@@ -376,38 +376,38 @@ errorlabel: Display.Text = "No archive."
 			Case System.Windows.Forms.Keys.Back
 				' Tells the keypress handler that follows not to append this key.
 				eKC = 1
-				backspace_Click(abcd, efgh)
+				backspace_Click(noSender, noEventArgs)
 			Case System.Windows.Forms.Keys.Enter
 				If IsNumeric(Display.Text) Then
 				Else
-					Call labelcmd_Click(abcd, efgh)
+					Call labelcmd_Click(noSender, noEventArgs)
 				End If
-			Case System.Windows.Forms.Keys.F1 : setmemory_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F2 : addmemory_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F3 : submemory_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F4 : readmemory_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.Insert : Savetape_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.Delete : labelcmd_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F5 : X2function_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F6 : squareroot_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F7 : inverse_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F8 : ythpower_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.PageUp : selectMem_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.PageDown : memdown_Click(abcd, efgh)
+			Case System.Windows.Forms.Keys.F1 : setmemory_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F2 : addmemory_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F3 : submemory_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F4 : readmemory_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.Insert : Savetape_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.Delete : labelcmd_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F5 : X2function_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F6 : squareroot_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F7 : inverse_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F8 : ythpower_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.PageUp : selectMem_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.PageDown : memdown_Click(noSender, noEventArgs)
 			' Home and End step all three selector groups together.
 			Case System.Windows.Forms.Keys.Home
-				Call trigonometry_Click(abcd, efgh)
-				Call ConversionAdv_Click(abcd, efgh)
-				Call cnstadv_Click(abcd, efgh)
+				Call trigonometry_Click(noSender, noEventArgs)
+				Call ConversionAdv_Click(noSender, noEventArgs)
+				Call cnstadv_Click(noSender, noEventArgs)
 			Case System.Windows.Forms.Keys.End
-				Call trigback_Click(abcd, efgh)
-				Call conversionreverse_Click(abcd, efgh)
-				Call cnstntreverse_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F9 : konstant_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F10 : mean_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F11 : regression_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.F12 : multipleregression_Click(abcd, efgh)
-			Case System.Windows.Forms.Keys.Escape : Exit_Renamed_Click(abcd, efgh)
+				Call trigback_Click(noSender, noEventArgs)
+				Call conversionreverse_Click(noSender, noEventArgs)
+				Call cnstntreverse_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F9 : konstant_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F10 : mean_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F11 : regression_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.F12 : multipleregression_Click(noSender, noEventArgs)
+			Case System.Windows.Forms.Keys.Escape : Exit_Renamed_Click(noSender, noEventArgs)
 		End Select
 		
 	End Sub

@@ -108,7 +108,7 @@ Partial Public Class Calculator
     Private Sub Exit2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Exit2.Click
 
         ' The state is saved before stopping, so the next load restores this session.
-        Call SaveMemory_Click(abcd, efgh)
+        Call SaveMemory_Click(noSender, noEventArgs)
 
         End
     End Sub

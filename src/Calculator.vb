@@ -191,8 +191,8 @@ Partial Public Class Calculator
 	''' Declared As Object, so member calls and operators on it are resolved at run time under
 	''' Option Strict Off. Errors surface as run-time exceptions, not compile errors.
 	''' </summary>
-	Private efgh As Object
-	Private abcd As Integer
+	Private noEventArgs As Object
+	Private noSender As Integer
 	Private jfact As Double
 	Private stuump As Double
 	Private displaytext2 As String
