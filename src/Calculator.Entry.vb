@@ -129,20 +129,20 @@ Partial Public Class Calculator
 						tapelist(rw) = "   " & Display.Text & memred
 					Else
 						If opp = 1 Then
-							zzz = "+ "
+							opsign = "+ "
 						End If
 						If opp = 2 Then
-							zzz = "- "
+							opsign = "- "
 						End If
 						If opp = 3 Then
-							zzz = "* "
+							opsign = "* "
 						End If
 						If opp = 4 Then
-							zzz = "÷ "
+							opsign = "÷ "
 						End If
 						
 						
-                        tapelist(rw) = zzz & Display.Text & memred
+                        tapelist(rw) = opsign & Display.Text & memred
 						
                         ' The previous tape line is rewritten without its statistic label, so only
                         ' the newest line carries the current mean, variance and similar values.

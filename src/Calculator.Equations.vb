@@ -679,16 +679,16 @@ out:
                         ' The payment number is split into years and months: 30 gives 2.5, printed
                         ' as 2 yrs and 6 mo.
                         trans = pn / 12
-                        moths = trans - Int(trans)
+                        months = trans - Int(trans)
                         trans = Int(trans)
-                        moths = moths * 12
+                        months = months * 12
                         processnumber(Str(trans))
                         trans = stump
-                        processnumber(Str(moths))
-                        moths = stump
+                        processnumber(Str(months))
+                        months = stump
                         tapelist(rw) = ""
                         rw = rw + 1
-                        tapelist(rw) = "paymnt #" & pn & ": " & trans & " yrs. " & moths & " mo."
+                        tapelist(rw) = "paymnt #" & pn & ": " & trans & " yrs. " & months & " mo."
                         rw = rw + 1
                         tapelist(rw) = "total interest:  $" & CStr(totalinterest)
                         rw = rw + 1

@@ -240,7 +240,7 @@ Partial Public Class Calculator
 	Private store As String
 	Private spaces As String
 	Private zz As String
-	Private zzz As String
+	Private opsign As String
 	Private striing As String
 	Private letter As String
 	Private rrr As Short
@@ -328,7 +328,7 @@ Partial Public Class Calculator
 	Private highcount As Integer
 	Private trans As Double
 	Private median As Double
-	Private moths As Double
+	Private months As Double
 	Private flip As Short
 	Private nn As Double
 	Private n As Short
