@@ -4,10 +4,6 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class Calculator
 	Inherits System.Windows.Forms.Form
 	
-	
-	' section variables:
-	
-	
 	''' <summary>
 	''' Adds or subtracts the display value to the first number inside the current memory register
 	''' text and keeps any label around it. Example: register "rent 120 due", display "30", "add"
