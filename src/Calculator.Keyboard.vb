@@ -157,7 +157,6 @@ erread: Display.Text = "Error"
 	
 	' switches the display panel to the archiveform
 	Private Sub CallArchive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CallArchive.Click
-		Dim a As String = ""
 		Archiveview1.ListBox1.Items.Clear()
 		' check for archive file
 		On Error GoTo errorlabel
@@ -166,8 +165,7 @@ erread: Display.Text = "Error"
 		' file exists
 		On Error GoTo 0
 		While Not EOF(1)
-			a = LineInput(1)
-			Archiveview1.ListBox1.Items.Add(a)
+			Archiveview1.ListBox1.Items.Add(LineInput(1))
 		End While
 		Archiveview1.ShowDialog()
 		Display.Text = Archiveview1.ListBox1.Text ' same as the passed text

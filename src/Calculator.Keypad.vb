@@ -263,9 +263,7 @@ Partial Public Class Calculator
 				
 			Else
 				
-				Dim datastring As String = "add"
-				
-				Call disnummemstng(datastring)
+				Call disnummemstng("add")
 				
 			End If
 			
@@ -362,8 +360,7 @@ Partial Public Class Calculator
 				
 			Else
 				
-				Dim datastring As String = "sub"
-				Call disnummemstng(datastring)
+				Call disnummemstng("sub")
 				
 			End If
 			
