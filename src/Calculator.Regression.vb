@@ -294,11 +294,11 @@ nofile:
     End Sub
     Private Sub multipleregression_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles multipleregression.Click
 
-        Dim crlf As String
-        Dim display1 As String
-        Dim store As String
-        Dim full As String
-        Dim jj As String
+        Dim btext As String
+        Dim m1text As String
+        Dim m2text As String
+        Dim stderrtext As String
+        Dim coeftext As String
 
         fixdecimal_Click()
 
@@ -468,25 +468,25 @@ nofile:
                 End If
 
                 processnumber(Str(b1))
-                display1 = stump
+                m1text = stump
                 processnumber(Str(b2))
-                store = stump
-                tapelist(rw) = " m1=" & display1 & " m2=" & store
+                m2text = stump
+                tapelist(rw) = " m1=" & m1text & " m2=" & m2text
                 writeout()
                 rw = rw + 1
                 scrolopen()
                 nudge = 1
                 processnumber(Str(a2))
-                crlf = stump
+                btext = stump
                 processnumber(Str(stderr))
-                full = stump
-                tapelist(rw) = " b=" & crlf & " std.er.=" & full
+                stderrtext = stump
+                tapelist(rw) = " b=" & btext & " std.er.=" & stderrtext
                 writeout()
                 rw = rw + 1
                 scrolopen()
                 processnumber(Str(MulCoefDeterm))
-                jj = stump
-                tapelist(rw) = " mult.coef.determ.=" & jj
+                coeftext = stump
+                tapelist(rw) = " mult.coef.determ.=" & coeftext
                 rw = rw + 1
                 tapelist(rw) = ""
                 writeout()
