@@ -196,14 +196,14 @@ ending:
     Public Sub loadtape_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles loadtape.Click
 
 
-        Dim basher As Integer
+        Dim savedoverlongs As Integer
         'loads a tape from the tapelist.txt file
         On Error GoTo nofile
         FileOpen(2, "tapelist.txt", OpenMode.Input)
         Input(2, vv)
-        Input(2, basher)
+        Input(2, savedoverlongs)
         ' Overlong answers from the file add to those already counted here.
-        overlongs = overlongs + basher
+        overlongs = overlongs + savedoverlongs
         For i = 0 To vv
             Input(2, tapelist(rw + i))
         Next i
