@@ -14,7 +14,6 @@ Partial Public Class Calculator
         Dim X1x, x2x As String
         Dim c, z As Double
         Dim s As Integer
-        Dim t As String
         Dim prin2, intt2 As Double
 
         fixdecimal_Click()
@@ -1783,8 +1782,7 @@ out:
                             area = 0
                             For k = 1 To toppp
                                 ' Only "normalcurve" sets pp and pp2 here.
-                                t = ainttog
-                                Select Case t
+                                Select Case ainttog
                                     Case "normalcurve"
                                         pp = normalcurvevalue(p, sd, Xlow)
                                         pp2 = normalcurvevalue(p, sd, Xlow + Xwidth)
