@@ -418,11 +418,9 @@ ErrorHandler:
 	
 	Public Sub formator()
 		fixdecimal_Click()
-		Dim hind As String = Str(CDbl(Decimalplaces.Text))
-		
 		' Str gives a leading space for non-negative values, hence the " n" labels. Only 0 to 15
 		' are matched. Any other value leaves savver unchanged.
-		Select Case hind
+		Select Case Str(CDbl(Decimalplaces.Text))
 			Case " 0"
 				savver = VB6.Format(DT, "0E-00")
 			Case " 1"
