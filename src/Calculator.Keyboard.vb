@@ -13,7 +13,6 @@ Partial Public Class Calculator
 		' insert incoming buffer number in memory into memory variable
 		Dim ll, m, m1, m5, m6, ot As Integer
 		Dim v As Double
-		Dim BQ As String
 		
 		ll = Len(memory(memset)) ' length of memory
 		m1 = 0 ' step counter used in check for no number in memory
@@ -60,8 +59,7 @@ Partial Public Class Calculator
 			If m1 = 2 Then ' make memory string
 				If addorsub = "sub" Then v = Val(VB.Mid(memory(memset), m, m6 - m + 1)) - CDbl(Display.Text)
 				If addorsub = "add" Then v = Val(VB.Mid(memory(memset), m, m6 - m + 1)) + CDbl(Display.Text)
-				BQ = VB.Trim(Str(v))
-				processnumber((BQ))
+				processnumber(VB.Trim(Str(v)))
 				' Characters m through m6 are replaced by the formatted result left in stump by
 				' processnumber. The text on both sides is kept as it is.
 				memory(memset) = VB.Left(memory(memset), m - 1) + stump + VB.Right(memory(memset), ll - m6) 'insert incoming number into memory string

@@ -214,7 +214,7 @@ Partial Public Class Calculator
 		On Error GoTo errorcatch22
 		
 		
-		Dim memnumb, displaynumb As String
+		Dim memnumb As String
 		
 		If IsNumeric(Memory(memset)) And Memory(memset) <> "" Then
 			memnumb = "yes"
@@ -256,9 +256,7 @@ Partial Public Class Calculator
 				' Str leaves a leading space for positive results, e.g. 2.5 + 1 gives " 3.5". The
 				' value passes through processnumber, and the stored result is read back from
 				' stump.
-				displaynumb = Str(CDbl(Memory(memset)) + CDbl(Display.Text))
-				
-				Call processnumber(displaynumb)
+				Call processnumber(Str(CDbl(Memory(memset)) + CDbl(Display.Text)))
 				Memory(memset) = stump
 				
 			Else
@@ -294,7 +292,6 @@ Partial Public Class Calculator
 			Exit Sub
 		End If
 		
-		Dim sss As String
 		Dim memberlen, displaylen As Integer
 		Dim memnumb As String
 		
@@ -353,9 +350,7 @@ Partial Public Class Calculator
 					Exit Sub
 				End If
 				
-				sss = Str(CDbl(Memory(memset)) - CDbl(Display.Text))
-				
-				Call processnumber(sss)
+				Call processnumber(Str(CDbl(Memory(memset)) - CDbl(Display.Text)))
 				Memory(memset) = stump
 				
 			Else
